@@ -79,7 +79,7 @@ Module UF_InterfaceS
     End Sub
 
     Public Sub UF_applySinterface(theForm As Form, showIcon As Boolean, titleBarText_Empty4Default As String, showMenuButton As Boolean,
-                                 showMinButton As Boolean, showCloseButton As Boolean, navigationPanel As Panel, allPanels2Hide() As Panel)
+                                 showMinButton As Boolean, showCloseButton As Boolean, navigationPanel As Panel, ParamArray allPanels2Hide() As Panel)
 
         Dim navW As Integer = 0
         Dim baseLeft As Integer = 1
