@@ -2,7 +2,7 @@ Public Class SECRET_DISK_OPEN
 
     Private Sub SECRET_DISK_OPEN_Load(sender As Object, e As EventArgs) Handles Me.Load
         Dim disk As SD_Disk = secretDisk_Get(SD_selectedDiskID)
-        UF_InterfaceS.UF_applySinterface(Me, True, disk.Name & " (" & disk.Letter & ":)", False, False, True, Nothing, Panel1)
+        UF_InterfaceS.UF_applySinterface(Me, True, "Open " & disk.Name & " (" & disk.Letter & ":)", False, False, True, Nothing, Panel1)
         UF_InterfaceS.applyStyle2button(Button1)
         UF_InterfaceS.panelSHideAll()
         UF_InterfaceS.panelSShow(Panel1, Me, True, True)

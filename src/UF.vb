@@ -14,7 +14,7 @@ Module UF
     ''' </summary>
     Public ReadOnly Property Path_ProgramFiles_AppFramework As String
         Get
-            Return IO.Path.GetDirectoryName(GetType(UF).Assembly.Location) & "\AppFramework"
+            Return IO.Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "AppFramework")
         End Get
     End Property
 
