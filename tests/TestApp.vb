@@ -14,7 +14,7 @@ Public MustInherit Class TestApp
             DeleteSetting(perAppOnly.SCN)
         Catch ex As ArgumentException
         End Try
-        Process.Start("rm", "-rf " & Environment.GetEnvironmentVariable("HOME") & "/.subst " & Environment.GetEnvironmentVariable("HOME") & "/.config").WaitForExit()
+        Process.Start("rm", "-rf " & Environment.GetEnvironmentVariable("HOME") & "/.subst " & Environment.GetFolderPath(Environment.SpecialFolder.ApplicationData) & "/" & perAppOnly.SCN).WaitForExit()
         UF.UActivated = False
         secretDisk_Initialization()
     End Sub
