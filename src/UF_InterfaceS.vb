@@ -11,6 +11,8 @@ Module UF_InterfaceS
     Private Height_Of_Bar_And_Pics As Integer = 40
     Private Width_Of_Pics As Integer = 45
     Private SContextMenu As New ContextMenuStrip
+    Private SContextMenuEnter As EventHandler
+    Private SContextMenuLeave As EventHandler
     Private helper4timer As Integer = 0
     Private helper4timerB As Boolean = False
     Private allSPanels() As Panel = {}
@@ -440,8 +442,13 @@ Module UF_InterfaceS
         AddHandler mSite.Click, Sub(sender1, e1) mnuItem_Clicked(sender1, e1, p)
         SContextMenu.Items.Add(mSite)
 
-        AddHandler SContextMenu.MouseEnter, Sub(sender1, e1) UFI_contextMenu_ENTER(sender1, e1, p)
-        AddHandler SContextMenu.MouseLeave, Sub(sender1, e1) UFI_contextMenu_LEAVE(sender1, e1, p)
+        ' The menu is shared, so the handlers of the previous click are taken off first.
+        RemoveHandler SContextMenu.MouseEnter, SContextMenuEnter
+        RemoveHandler SContextMenu.MouseLeave, SContextMenuLeave
+        SContextMenuEnter = Sub(sender1, e1) UFI_contextMenu_ENTER(sender1, e1, p)
+        SContextMenuLeave = Sub(sender1, e1) UFI_contextMenu_LEAVE(sender1, e1, p)
+        AddHandler SContextMenu.MouseEnter, SContextMenuEnter
+        AddHandler SContextMenu.MouseLeave, SContextMenuLeave
         ' Opens under the button, overlapping the bar's bottom pixel.
         SContextMenu.Show(p, New Point(CInt(0), CInt(Height_Of_Bar_And_Pics - 1)))
         Return True

@@ -35,6 +35,16 @@ Public Class FrameworkTests
         Assert.Equal("Upgrade to Professional", menu.Items("pro2").Text)
         Assert.Equal("English", menu.Items("clanguage").Text)
         menu.Hide()
+        ' The menu is shared: a click in a new main window leaves the closed window's button out.
+        main.Close()
+        Dim nextButton As PictureBox = Shown(Of SECRET_DISK)().Controls.Find("UFramework_Top_MenuButton", True)(0)
+        GetType(PictureBox).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(nextButton, {EventArgs.Empty})
+        menuButton.Image = Nothing
+        nextButton.Image = Nothing
+        GetType(ContextMenuStrip).GetMethod("OnMouseEnter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(menu, {EventArgs.Empty})
+        Assert.Null(menuButton.Image)
+        Assert.NotNull(nextButton.Image)
+        menu.Hide()
     End Sub
 
     <Fact>
