@@ -29,7 +29,8 @@ Public Class FrameworkTests
         Dim main As SECRET_DISK = Shown(Of SECRET_DISK)()
         Assert.True(UF.prefsGet_Long("UF", "MenuBlinker", 0) > 0)
         Dim menuButton As PictureBox = main.Controls.Find("UFramework_Top_MenuButton", True)(0)
-        GetType(PictureBox).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(menuButton, {EventArgs.Empty})
+        Dim click As Reflection.MethodInfo = GetType(PictureBox).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        click.Invoke(menuButton, {EventArgs.Empty})
         Dim menu As ContextMenuStrip = menuButton.ContextMenuStrip
         Assert.Equal({"pro2", "manualupdate", "subscribe", "contact", "clanguage", "about", "site"}, menu.Items.OfType(Of ToolStripMenuItem).Select(Function(item) item.Name))
         Assert.Equal("Upgrade to Professional", menu.Items("pro2").Text)
@@ -38,7 +39,7 @@ Public Class FrameworkTests
         ' The menu is shared: a click in a new main window leaves the closed window's button out.
         main.Close()
         Dim nextButton As PictureBox = Shown(Of SECRET_DISK)().Controls.Find("UFramework_Top_MenuButton", True)(0)
-        GetType(PictureBox).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(nextButton, {EventArgs.Empty})
+        click.Invoke(nextButton, {EventArgs.Empty})
         menuButton.Image = Nothing
         nextButton.Image = Nothing
         GetType(ContextMenuStrip).GetMethod("OnMouseEnter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(menu, {EventArgs.Empty})
