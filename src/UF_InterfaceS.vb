@@ -23,8 +23,7 @@ Module UF_InterfaceS
     ''' </summary>
     Private Function getFirmColor_FromInterfaceINI(colorCode As String) As Color
         Dim fileContent As String = UF.readINI(UCase(perAppOnly.SCN), colorCode, UF.Path_ProgramFiles_AppFramework & "\Interface\colors.ini", "")
-        Dim FileColor As Color = ColorTranslator.FromHtml(fileContent)
-        Return FileColor
+        Return ColorTranslator.FromHtml(fileContent)
     End Function
 
     ''' <summary>
@@ -212,7 +211,7 @@ Module UF_InterfaceS
             Dim imP As New PictureBox
             imP.Name = "UFramework_Top_CloseButton"
             imP.Width = Width_Of_Pics
-            imP.Height = (Height_Of_Bar_And_Pics - 0)
+            imP.Height = Height_Of_Bar_And_Pics
             imP.Top = 0
             imP.Left = rightLimit
             imP.Image = UF.GetImageFromFile_WithoutLocking(UF.Path_ProgramFiles_AppFramework & "\Interface\ui_closeButton_flat.png")
@@ -229,7 +228,7 @@ Module UF_InterfaceS
             Dim imP As New PictureBox
             imP.Name = "UFramework_Top_MinimizeButton"
             imP.Width = Width_Of_Pics
-            imP.Height = (Height_Of_Bar_And_Pics - 0)
+            imP.Height = Height_Of_Bar_And_Pics
             imP.Top = 0
             imP.Left = rightLimit
             imP.Image = UF.GetImageFromFile_WithoutLocking(UF.Path_ProgramFiles_AppFramework & "\Interface\ui_minButton_flat.png")
@@ -246,7 +245,7 @@ Module UF_InterfaceS
             Dim imP As New PictureBox
             imP.Name = "UFramework_Top_MenuButton"
             imP.Width = Width_Of_Pics
-            imP.Height = (Height_Of_Bar_And_Pics - 0)
+            imP.Height = Height_Of_Bar_And_Pics
             imP.Top = 0
             imP.Left = rightLimit
             imP.Image = UF.GetImageFromFile_WithoutLocking(UF.Path_ProgramFiles_AppFramework & "\Interface\ui_menuButton_flat.png")
@@ -385,29 +384,24 @@ Module UF_InterfaceS
         it2add = New ToolStripMenuItem
         it2add.Text = UF.getTranslationUF("69")
         it2add.Name = "manualupdate"
-        Dim mupdate As ToolStripMenuItem = it2add
-        AddHandler mupdate.Click, Sub(sender1, e1) mnuItem_Clicked(sender1, e1, p)
-        SContextMenu.Items.Add(mupdate)
+        AddHandler it2add.Click, Sub(sender1, e1) mnuItem_Clicked(sender1, e1, p)
+        SContextMenu.Items.Add(it2add)
 
         it2add = New ToolStripMenuItem
         it2add.Text = UF.getTranslationUF("63")
         it2add.Name = "subscribe"
-        Dim subscribe As ToolStripMenuItem = it2add
-        AddHandler subscribe.Click, Sub(sender1, e1) mnuItem_Clicked(sender1, e1, p)
-        SContextMenu.Items.Add(subscribe)
+        AddHandler it2add.Click, Sub(sender1, e1) mnuItem_Clicked(sender1, e1, p)
+        SContextMenu.Items.Add(it2add)
 
-        Dim seperator2 As New ToolStripSeparator
-        SContextMenu.Items.Add(seperator2)
+        SContextMenu.Items.Add(New ToolStripSeparator)
 
         it2add = New ToolStripMenuItem
         it2add.Text = UF.getTranslationUF("66")
         it2add.Name = "contact"
-        Dim mContact As ToolStripMenuItem = it2add
-        AddHandler mContact.Click, Sub(sender1, e1) mnuItem_Clicked(sender1, e1, p)
-        SContextMenu.Items.Add(mContact)
+        AddHandler it2add.Click, Sub(sender1, e1) mnuItem_Clicked(sender1, e1, p)
+        SContextMenu.Items.Add(it2add)
 
-        Dim seperator4 As New ToolStripSeparator
-        SContextMenu.Items.Add(seperator4)
+        SContextMenu.Items.Add(New ToolStripSeparator)
 
         ' The flag image is used only when a file for the current language exists. Otherwise the
         ' item shows text only.
@@ -416,31 +410,27 @@ Module UF_InterfaceS
             it2add.Text = UF.languageNameConvertor(UF.ULanguage)
             it2add.Name = "clanguage"
             it2add.Image = UF.GetImageFromFile_WithoutLocking(UF.Path_ProgramFiles_AppFramework & "\Languages-flags\" & UF.ULanguage & ".png")
-            Dim lang100 As ToolStripMenuItem = it2add
-            AddHandler lang100.Click, Sub(sender1, e1) mnuItem_Clicked(sender1, e1, p)
-            SContextMenu.Items.Add(lang100)
+            AddHandler it2add.Click, Sub(sender1, e1) mnuItem_Clicked(sender1, e1, p)
+            SContextMenu.Items.Add(it2add)
         Else
             it2add = New ToolStripMenuItem
             it2add.Text = UF.languageNameConvertor(UF.ULanguage)
             it2add.Name = "clanguage"
-            Dim lang100 As ToolStripMenuItem = it2add
-            AddHandler lang100.Click, Sub(sender1, e1) mnuItem_Clicked(sender1, e1, p)
-            SContextMenu.Items.Add(lang100)
+            AddHandler it2add.Click, Sub(sender1, e1) mnuItem_Clicked(sender1, e1, p)
+            SContextMenu.Items.Add(it2add)
         End If
 
         it2add = New ToolStripMenuItem
         it2add.Text = UF.getTranslationUF("68")
         it2add.Name = "about"
-        Dim mAbout As ToolStripMenuItem = it2add
-        AddHandler mAbout.Click, Sub(sender1, e1) mnuItem_Clicked(sender1, e1, p)
-        SContextMenu.Items.Add(mAbout)
+        AddHandler it2add.Click, Sub(sender1, e1) mnuItem_Clicked(sender1, e1, p)
+        SContextMenu.Items.Add(it2add)
 
         it2add = New ToolStripMenuItem
         it2add.Text = UF.getTranslationUF("62")
         it2add.Name = "site"
-        Dim mSite As ToolStripMenuItem = it2add
-        AddHandler mSite.Click, Sub(sender1, e1) mnuItem_Clicked(sender1, e1, p)
-        SContextMenu.Items.Add(mSite)
+        AddHandler it2add.Click, Sub(sender1, e1) mnuItem_Clicked(sender1, e1, p)
+        SContextMenu.Items.Add(it2add)
 
         ' The menu is shared, so the handlers of the previous click are taken off first.
         RemoveHandler SContextMenu.MouseEnter, SContextMenuEnter
@@ -450,7 +440,7 @@ Module UF_InterfaceS
         AddHandler SContextMenu.MouseEnter, SContextMenuEnter
         AddHandler SContextMenu.MouseLeave, SContextMenuLeave
         ' Opens under the button, overlapping the bar's bottom pixel.
-        SContextMenu.Show(p, New Point(CInt(0), CInt(Height_Of_Bar_And_Pics - 1)))
+        SContextMenu.Show(p, New Point(0, Height_Of_Bar_And_Pics - 1))
         Return True
     End Function
 
