@@ -13,8 +13,8 @@ Module UF_InterfaceS
     Private SContextMenu As New ContextMenuStrip
     Private SContextMenuEnter As EventHandler
     Private SContextMenuLeave As EventHandler
-    Private helper4timer As Integer = 0
-    Private helper4timerB As Boolean = False
+    Private menuBlinkTicks As Integer = 0
+    Private menuBlinkHoverShown As Boolean = False
     Private allSPanels() As Panel = {}
 
     ''' <summary>
@@ -31,8 +31,8 @@ Module UF_InterfaceS
     ''' array is empty and this does nothing.
     ''' </summary>
     Public Sub panelSHideAll()
-        For Each panel6 As Panel In allSPanels
-            panel6.Visible = False
+        For Each sPanel As Panel In allSPanels
+            sPanel.Visible = False
         Next
         Application.DoEvents()
     End Sub
@@ -41,10 +41,10 @@ Module UF_InterfaceS
     ''' Shows one panel without hiding the others, so callers hide the rest first. DoEvents lets
     ''' queued events and paints run during the switch.
     ''' </summary>
-    Public Sub panelSShow(panelName As Panel, myForm As Form, showIconAndText As Boolean, showUndLine As Boolean)
+    Public Sub panelSShow(thePanel As Panel, myForm As Form, showIconAndText As Boolean, showUndLine As Boolean)
         myForm.SuspendLayout()
         Application.DoEvents()
-        panelName.Visible = True
+        thePanel.Visible = True
         ' These lookups need UF_applySinterface to have run on myForm first. The names must match
         ' the ones assigned there, or TopPanel is Nothing and the next line throws.
         Dim TopPanel As Panel = myForm.Controls("UFramework_TopMPanel")
@@ -70,13 +70,13 @@ Module UF_InterfaceS
         Application.DoEvents()
     End Sub
 
-    Public Sub applyStyle2button(buttonName As Button)
-        buttonName.ForeColor = getFirmColor_FromInterfaceINI("SIV_FIRM_TEXT_ON_BACKGROUND")
-        buttonName.BackColor = getFirmColor_FromInterfaceINI("SIV_FIRM_BACKGROUND")
-        buttonName.FlatStyle = FlatStyle.Flat
-        buttonName.FlatAppearance.BorderSize = 0
+    Public Sub applyStyle2button(theButton As Button)
+        theButton.ForeColor = getFirmColor_FromInterfaceINI("SIV_FIRM_TEXT_ON_BACKGROUND")
+        theButton.BackColor = getFirmColor_FromInterfaceINI("SIV_FIRM_BACKGROUND")
+        theButton.FlatStyle = FlatStyle.Flat
+        theButton.FlatAppearance.BorderSize = 0
         ' Without this, the visual style overrides BackColor.
-        buttonName.UseVisualStyleBackColor = False
+        theButton.UseVisualStyleBackColor = False
     End Sub
 
     Public Sub UF_applySinterface(theForm As Form, showIcon As Boolean, titleBarText_Empty4Default As String, showMenuButton As Boolean,
@@ -96,10 +96,10 @@ Module UF_InterfaceS
             baseLeft = (navW + 1)
         End If
 
-        For Each panel6 As Panel In allPanels2Hide
-            panel6.Visible = False
-            panel6.Top = (Height_Of_Bar_And_Pics + 1)
-            panel6.Left = (1 + navW)
+        For Each sPanel As Panel In allPanels2Hide
+            sPanel.Visible = False
+            sPanel.Top = (Height_Of_Bar_And_Pics + 1)
+            sPanel.Left = (1 + navW)
         Next
         ' Kept so panelSHideAll can reach these panels. Only the panels from the most recent call
         ' are kept.
@@ -265,7 +265,7 @@ Module UF_InterfaceS
                     sMenuBlinkerTimer = New Timer()
                     sMenuBlinkerTimer.Interval = 12000
                     sMenuBlinkerTimer.Enabled = True
-                    AddHandler sMenuBlinkerTimer.Tick, Sub(senderA, eA) MyTimerTick(senderA, eA, imP)
+                    AddHandler sMenuBlinkerTimer.Tick, Sub(senderA, eA) sMenuBlinkerTimer_Tick(senderA, eA, imP)
                 Catch ex As Exception
                 End Try
             End If
@@ -289,22 +289,22 @@ Module UF_InterfaceS
     ''' Alternates the menu button image to draw attention. Errors are swallowed so a missing image
     ''' cannot break the timer.
     ''' </summary>
-    Private Function MyTimerTick(sender As Object, e As EventArgs, p As PictureBox)
+    Private Function sMenuBlinkerTimer_Tick(sender As Object, e As EventArgs, p As PictureBox)
         Try
-            helper4timer = helper4timer + 1
+            menuBlinkTicks = menuBlinkTicks + 1
             ' The first tick comes after 12000 ms, then every 50 ms. Ten ticks alternate the image
             ' starting with hover, so the tenth leaves the flat image showing.
             sMenuBlinkerTimer.Interval = 50
-            If helper4timerB = True Then
-                helper4timerB = False
+            If menuBlinkHoverShown = True Then
+                menuBlinkHoverShown = False
                 p.Image = UF.GetImageFromFile_WithoutLocking(UF.Path_ProgramFiles_AppFramework & "\Interface\ui_menuButton_flat.png")
             Else
-                helper4timerB = True
+                menuBlinkHoverShown = True
                 p.Image = UF.GetImageFromFile_WithoutLocking(UF.Path_ProgramFiles_AppFramework & "\Interface\ui_menuButton_hover.png")
             End If
             ' After ten ticks the shared timer is disabled and cleared. There is one timer per
             ' module, not one per form.
-            If helper4timer = 10 Then helper4timer = 0 : sMenuBlinkerTimer.Enabled = False : sMenuBlinkerTimer = Nothing
+            If menuBlinkTicks = 10 Then menuBlinkTicks = 0 : sMenuBlinkerTimer.Enabled = False : sMenuBlinkerTimer = Nothing
         Catch ex As Exception
         End Try
         Return True
