@@ -16,16 +16,16 @@ Public Class Launcher
                 ' "oh", "o" and "h" all read the disk ID from index 2, which must exist and must
                 ' be numeric for CInt.
                 If splitParameters(1) = "oh" Then
-                    Dim ProcessIsOpen As Boolean = False
+                    Dim DiskIsOpen As Boolean = False
                     secretDisk_getOpenDisks()
                     For Each SD_OBJECT As DictionaryEntry In SD_openDisksHASH
                         ' A disk counts as open when any entry's value equals the ID text, so "oh"
                         ' shows the close form for it and the open form otherwise.
                         If SD_OBJECT.Value = splitParameters(2) Then
-                            ProcessIsOpen = True
+                            DiskIsOpen = True
                         End If
                     Next
-                    If ProcessIsOpen = True Then
+                    If DiskIsOpen = True Then
                         'selected disk muss als globale VAR festgelegt werden!
                         SD_selectedDiskID = CInt(splitParameters(2))
                         My.Forms.SECRET_DISK_CLOSE.Show()
