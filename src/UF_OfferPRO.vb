@@ -16,7 +16,7 @@ Public Class UF_OfferPRO
     ''' <summary>
     ''' The array length sets how many promo messages rotate. The load code fills all four slots.
     ''' </summary>
-    Dim arr() As String = {"", "", "", ""}
+    Dim promoTexts() As String = {"", "", "", ""}
 
     Private Sub UF_OfferPRO_Load(sender As Object, e As EventArgs) Handles Me.Load
         Dim option2apply As Integer = 0
@@ -46,12 +46,12 @@ Public Class UF_OfferPRO
             Label3.Text = UF.getTranslationUF("45")
             Label4.Text = UF.getTranslationUF("46")
 
-            arr(0) = UF.getTranslationUF("40")
-            arr(1) = UF.getTranslationUF("41")
-            arr(2) = UF.getTranslationUF("42")
-            arr(3) = UF.getTranslationUF("43")
+            promoTexts(0) = UF.getTranslationUF("40")
+            promoTexts(1) = UF.getTranslationUF("41")
+            promoTexts(2) = UF.getTranslationUF("42")
+            promoTexts(3) = UF.getTranslationUF("43")
 
-            ' This must come after arr is filled, or the first message shown would be empty.
+            ' This must come after promoTexts is filled, or the first message shown would be empty.
             giveNextPromoText()
 
             UF_InterfaceS.panelSHideAll()
@@ -119,16 +119,16 @@ Public Class UF_OfferPRO
 
     Private Sub giveNextPromoText()
         ' The stored value is the index shown last. The default of -1 makes the first call ever
-        ' show arr(0).
+        ' show promoTexts(0).
         Dim promoIndex As Integer = UF.prefsGet_Integer("UF", "RecentProPromoText", -1)
         promoIndex += 1
         ' Wraps after the last slot. With four entries a stored 3 becomes 0, so the cycle is 0, 1,
         ' 2, 3, 0.
-        If promoIndex = arr.Length Then promoIndex = 0
+        If promoIndex = promoTexts.Length Then promoIndex = 0
         ' Saved on every call, so the rotation continues across program runs instead of always
         ' starting at the first message.
         UF.prefsSave("UF", "RecentProPromoText", promoIndex.ToString)
-        promoText.Text = arr(promoIndex)
+        promoText.Text = promoTexts(promoIndex)
     End Sub
 
     Private Sub Button3_Click(sender As Object, e As EventArgs) Handles Button3.Click
