@@ -1,5 +1,3 @@
-Imports System.Management
-
 Module UF_InterfaceS
 
     Dim sMenuBlinkerTimer As Timer

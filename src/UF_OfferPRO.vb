@@ -1,5 +1,3 @@
-Imports System.Windows
-
 Public Class UF_OfferPRO
     Const CS_DROPSHADOW As Integer = &H20000
 
